@@ -41,7 +41,7 @@ Partial Class frmHelp
         Me.lblHelp.Font = New System.Drawing.Font("Verdana", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.lblHelp.Location = New System.Drawing.Point(20, 50)
         Me.lblHelp.Name = "lblHelp"
-        Me.lblHelp.Size = New System.Drawing.Size(480, 260)
+        Me.lblHelp.Size = New System.Drawing.Size(480, 180)
         Me.lblHelp.TabIndex = 1
         Me.lblHelp.Text = "Difficulty Level sets the board sizes offered and the share of cells left blank:" & vbCrLf &
             "  Easy: 4x4, 6x6 or 9x9 boards, 40% of cells blank." & vbCrLf &
@@ -49,14 +49,13 @@ Partial Class frmHelp
             "  Hard: 9x9 or 16x16 boards, 60% of cells blank." & vbCrLf &
             "  Evil: 16x16 boards, 70% of cells blank." & vbCrLf & vbCrLf &
             "Content fills the boards with Numbers or with Letters." & vbCrLf & vbCrLf &
-            "Each run creates at most 100 games, or 3 games with 16x16 boards." & vbCrLf &
-            "Games are saved in a folder named after the level."
+            "Each run creates at most 100 games, or 3 games with 16x16 boards."
         '
         'frmHelp
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(9.0!, 18.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(520, 330)
+        Me.ClientSize = New System.Drawing.Size(520, 250)
         Me.Controls.Add(Me.lblHelp)
         Me.Controls.Add(Me.lblTitle)
         Me.Font = New System.Drawing.Font("Verdana", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
