@@ -424,7 +424,7 @@ Public Class Form1
             Dim success As Boolean = Await GenerateSudokuWithTimeout(gridSize, contentType, selectedDifficulty, outputPath, nextFileNumber, 12000)
 
             If Not success Then
-                ' If generation fails due to timeout, exit the loop after the current run
+                ' If generation fails or times out, exit the loop after the current run
                 hasTimeout = True
                 Exit For
             End If
@@ -441,8 +441,8 @@ Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Runs one game on a worker task, racing it against a delay of timeoutMs. True only means the
-    ''' task ended first; the task's Catch drops any error, so an error still counts as finished.
+    ''' Runs one game on a worker task, racing it against a delay of timeoutMs. True only when the
+    ''' task ended first and saved both images.
     ''' </summary>
     Private Async Function GenerateSudokuWithTimeout(gridSize As Integer, contentType As String, difficulty As String, outputPath As String, fileNumber As Integer, timeoutMs As Integer) As Task(Of Boolean)
         Dim cts As New System.Threading.CancellationTokenSource()
@@ -465,6 +465,7 @@ Public Class Form1
                     gameImage.Save(Path.Combine(outputPath, $"game_{fileNumber}.jpg"), System.Drawing.Imaging.ImageFormat.Jpeg)
                     solutionImage.Save(Path.Combine(outputPath, $"game_solution_{fileNumber}.jpg"), System.Drawing.Imaging.ImageFormat.Jpeg)
                 Catch ex As Exception
+                    Throw
                 Finally
                 End Try
             End Sub, cts.Token)
@@ -473,7 +474,7 @@ Public Class Form1
         Dim completedTask = Await System.Threading.Tasks.Task.WhenAny(generationTask, System.Threading.Tasks.Task.Delay(timeoutMs))
 
         If completedTask Is generationTask Then
-            Return True
+            Return generationTask.Status = System.Threading.Tasks.TaskStatus.RanToCompletion
         Else
             ' Timeout or cancellation
             cts.Cancel()

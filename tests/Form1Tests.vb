@@ -73,6 +73,11 @@ Public Class Form1Tests
             Assert.True(New FileInfo(Path.Combine(easy, name & ".jpg")).Length > 0, name)
         Next
         Assert.Equal(6, Directory.GetFiles(easy).Length)
+
+        ' A folder in the way of game_10.jpg fails that game: the run stops and skips no number.
+        Directory.CreateDirectory(Path.Combine(easy, "game_10.jpg"))
+        Create("2")
+        Assert.False(File.Exists(Path.Combine(easy, "game_11.jpg")))
     End Sub
 
     <Fact>
