@@ -4,6 +4,8 @@ Imports System.Drawing.Imaging
 Public Class Form1
     ' Declare and initialize the Random object at the class level
     Private rng As New Random(DateTime.Now.Millisecond + CInt(DateTime.Now.Ticks Mod Integer.MaxValue))
+    ' The token of the game being generated; FillSudoku stops when its timeout cancels it.
+    Private generationToken As System.Threading.CancellationToken
 
 
     Private Sub cboLevel_SelectedIndexChanged(sender As Object, e As EventArgs)
@@ -153,6 +155,7 @@ Public Class Form1
     ''' no value fits this cell.
     ''' </summary>
     Private Function FillSudoku(ByRef sudoku As String(,), gridSize As Integer, contentType As String, row As Integer, col As Integer) As Boolean
+        generationToken.ThrowIfCancellationRequested()
         Dim values As List(Of String) = GetValues(contentType, gridSize)
         ' Shuffling per cell is what makes each board different; without it every run would
         ' produce the same first solution.
@@ -442,10 +445,11 @@ Public Class Form1
 
     ''' <summary>
     ''' Runs one game on a worker task, racing it against a delay of timeoutMs. True only when the
-    ''' task ended first and saved both images.
+    ''' task ended first and saved both images; on a timeout the generation is cancelled.
     ''' </summary>
     Private Async Function GenerateSudokuWithTimeout(gridSize As Integer, contentType As String, difficulty As String, outputPath As String, fileNumber As Integer, timeoutMs As Integer) As Task(Of Boolean)
         Dim cts As New System.Threading.CancellationTokenSource()
+        generationToken = cts.Token
         Dim generationTask = System.Threading.Tasks.Task.Run(
             Sub()
                 Try

@@ -80,6 +80,27 @@ Public Class Form1Tests
         Assert.False(File.Exists(Path.Combine(easy, "game_11.jpg")))
     End Sub
 
+    ''' <summary>A Random that waits 1 ms a draw, so a board takes far longer than 100 ms.</summary>
+    Private Class SlowRandom
+        Inherits Random
+        Public Overrides Function [Next](maxValue As Integer) As Integer
+            Threading.Thread.Sleep(1)
+            Return MyBase.Next(maxValue)
+        End Function
+    End Class
+
+    <Fact>
+    Public Sub GenerationPastTheTimeoutIsCancelledAndSavesNothing()
+        GetType(SudoKuToImages.Form1).GetField("rng", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(form, New SlowRandom())
+        Directory.CreateDirectory(outputRoot)
+        Dim finished = CType(CallPrivate("GenerateSudokuWithTimeout", 9, "Numbers", "Easy", outputRoot, 1, 100), Task(Of Boolean))
+        While Not finished.IsCompleted
+            Application.DoEvents()
+        End While
+        Assert.False(finished.Result)
+        Assert.False(File.Exists(Path.Combine(outputRoot, "game_1.jpg")))
+    End Sub
+
     <Fact>
     Public Sub CreateRefusesEmptyInvalidAndTooManyGames()
         For Each games In {"", "abc", "0", "101"}
