@@ -294,6 +294,11 @@ Public Class Form1
         ' Draw the thicker bounding box around the grid
         g.DrawRectangle(thickPen, 0, 0, imageSize - 1, imageSize - 1)
 
+        font.Dispose()
+        textBrush.Dispose()
+        backgroundBrush.Dispose()
+        boldPen.Dispose()
+        thickPen.Dispose()
         g.Dispose()
         Return bmp
     End Function
@@ -468,6 +473,8 @@ Public Class Form1
                     ' Save the images
                     gameImage.Save(Path.Combine(outputPath, $"game_{fileNumber}.jpg"), System.Drawing.Imaging.ImageFormat.Jpeg)
                     solutionImage.Save(Path.Combine(outputPath, $"game_solution_{fileNumber}.jpg"), System.Drawing.Imaging.ImageFormat.Jpeg)
+                    gameImage.Dispose()
+                    solutionImage.Dispose()
                 Catch ex As Exception
                     Throw
                 Finally
