@@ -282,7 +282,7 @@ Public Class Form1
 
         Dim subGridSize As Integer = CInt(Math.Sqrt(gridSize))
 
-        If subGridSize = subGridSize AndAlso gridSize Mod subGridSize = 0 Then
+        If gridSize Mod subGridSize = 0 Then
             ' Box lines at every box boundary except the outer edges: for 9x9, x and y = 150 and
             ' 300.
             For i As Integer = 1 To (gridSize / subGridSize) - 1
