@@ -16,7 +16,7 @@ Public Class Form1
             Case "Easy"
                 cboGridSize.Items.Add("4x4")
                 cboGridSize.Items.Add("9x9")
-                cboGridSize.SelectedIndex = 1 ' Default to 1
+                cboGridSize.SelectedIndex = 1 ' Default to 9x9
             Case "Medium"
                 cboGridSize.Items.Add("9x9")
                 cboGridSize.Items.Add("16x16")
