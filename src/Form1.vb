@@ -412,7 +412,7 @@ Public Class Form1
 
         ' Determine the next number for file naming
         Dim nextFileNumber As Integer = GetNextFileNumber(outputPath)
-        Dim hasTimeout As Boolean = False
+        Dim hasFailure As Boolean = False
 
         ' Games run one at a time, each awaited before the next, so only one task uses rng at
         ' once. The file number advances only after a success.
@@ -433,7 +433,7 @@ Public Class Form1
 
             If Not success Then
                 ' If generation fails or times out, exit the loop after the current run
-                hasTimeout = True
+                hasFailure = True
                 Exit For
             End If
 
@@ -443,7 +443,7 @@ Public Class Form1
             GC.WaitForPendingFinalizers()
         Next
 
-        Dim resultMessage = If(hasTimeout, "Some games could not be generated (this occasionally happens with 16x16 grids due to their intensive resource usage). We recommend restarting the software, and then you can continue generating games.", $"{numberOfGames} games And their solutions were created successfully in the '{If(groupPro.Visible, selectedDifficulty, "output")}' folder!")
+        Dim resultMessage = If(hasFailure, "Some games could not be generated (this occasionally happens with 16x16 grids due to their intensive resource usage). We recommend restarting the software, and then you can continue generating games.", $"{numberOfGames} games And their solutions were created successfully in the '{If(groupPro.Visible, selectedDifficulty, "output")}' folder!")
         MessageBox.Show(resultMessage, "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
         Me.lblPleaseWait.Visible = False
     End Sub
