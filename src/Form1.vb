@@ -457,28 +457,23 @@ Public Class Form1
         generationToken = cts.Token
         Dim generationTask = System.Threading.Tasks.Task.Run(
             Sub()
-                Try
-                    Dim sudoku = GenerateSudoku(gridSize, contentType)
-                    Dim solutionCopy(gridSize - 1, gridSize - 1) As String
-                    ' Copied before RemoveNumbers blanks cells, so the solution keeps every value;
-                    ' swapping these steps would draw the puzzle as its own solution.
-                    Array.Copy(sudoku, solutionCopy, sudoku.Length)
+                Dim sudoku = GenerateSudoku(gridSize, contentType)
+                Dim solutionCopy(gridSize - 1, gridSize - 1) As String
+                ' Copied before RemoveNumbers blanks cells, so the solution keeps every value;
+                ' swapping these steps would draw the puzzle as its own solution.
+                Array.Copy(sudoku, solutionCopy, sudoku.Length)
 
-                    ' Remove numbers for the game image
-                    RemoveNumbers(sudoku, difficulty, gridSize, contentType)
-                    Dim gameImage = CreateSudokuImage(sudoku, False, contentType)
+                ' Remove numbers for the game image
+                RemoveNumbers(sudoku, difficulty, gridSize, contentType)
+                Dim gameImage = CreateSudokuImage(sudoku, False, contentType)
 
-                    Dim solutionImage = CreateSudokuImage(solutionCopy, True, contentType)
+                Dim solutionImage = CreateSudokuImage(solutionCopy, True, contentType)
 
-                    ' Save the images
-                    gameImage.Save(Path.Combine(outputPath, $"game_{fileNumber}.jpg"), System.Drawing.Imaging.ImageFormat.Jpeg)
-                    solutionImage.Save(Path.Combine(outputPath, $"game_solution_{fileNumber}.jpg"), System.Drawing.Imaging.ImageFormat.Jpeg)
-                    gameImage.Dispose()
-                    solutionImage.Dispose()
-                Catch ex As Exception
-                    Throw
-                Finally
-                End Try
+                ' Save the images
+                gameImage.Save(Path.Combine(outputPath, $"game_{fileNumber}.jpg"), System.Drawing.Imaging.ImageFormat.Jpeg)
+                solutionImage.Save(Path.Combine(outputPath, $"game_solution_{fileNumber}.jpg"), System.Drawing.Imaging.ImageFormat.Jpeg)
+                gameImage.Dispose()
+                solutionImage.Dispose()
             End Sub, cts.Token)
 
         ' Wait for the task to complete or timeout
