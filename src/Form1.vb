@@ -470,8 +470,8 @@ Public Class Form1
                 Dim solutionImage = CreateSudokuImage(solutionCopy, True, contentType)
 
                 ' Save the images
-                gameImage.Save(Path.Combine(outputPath, $"game_{fileNumber}.jpg"), System.Drawing.Imaging.ImageFormat.Jpeg)
-                solutionImage.Save(Path.Combine(outputPath, $"game_solution_{fileNumber}.jpg"), System.Drawing.Imaging.ImageFormat.Jpeg)
+                gameImage.Save(Path.Combine(outputPath, $"game_{fileNumber}.jpg"), ImageFormat.Jpeg)
+                solutionImage.Save(Path.Combine(outputPath, $"game_solution_{fileNumber}.jpg"), ImageFormat.Jpeg)
                 gameImage.Dispose()
                 solutionImage.Dispose()
             End Sub, cts.Token)
